@@ -38,11 +38,11 @@ Public Class Activation
     End Sub
 
     Private Sub Activation_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.TextBox1.Text = MainForm.GetHardwareID
+        Me.TextBox1.Text = MainForm.GetActivationCode
         ActivationCodeTextBox.Text = My.Settings.ActivationID
         If MainForm.IsActivated Then
             Label6.Text = "Activated"
-        ElseIf MainForm.CheckTrial Then
+        ElseIf MainForm.IsTimeLocked Then
             Dim Temp As New Date(2000, 1, 1)
             Dim d As Date
             ' My.Settings.Info counts days from 1 Jan 2000, and the trial lasts 30 days from that

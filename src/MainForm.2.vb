@@ -5,7 +5,7 @@ Partial Friend Class MainForm
 
     Private Sub MainForm_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
         Try
-            If It = True Then
+            If IsTimeLocked() = True Then
                 Dim LastFiredDay As Date
                 ' My.Settings.Info holds a day count from 1/1/2000, so a value of 10 gives the
                 ' tenth day after that date.
@@ -19,7 +19,7 @@ Partial Friend Class MainForm
                 Else
                     ToolStripStatusLabel1.Text = "Trial Expired"
                 End If
-            ElseIf IO() = False Then
+            ElseIf IsTraial() = False Then
                 'We've expired
                 ToolStripStatusLabel1.Text = "Trial Expired"
             Else
@@ -74,12 +74,19 @@ Partial Friend Class MainForm
             ' Zero means no DPI-changed message has arrived yet, so the DPI is read once from the
             ' main window's device context.
             If _CurrentDPI = 0 Then
-                Dim hdc As IntPtr
-                Dim hwnd As IntPtr = Process.GetCurrentProcess().MainWindowHandle
-                hdc = GetDC(hwnd)
-                _CurrentDPI = GetDeviceCaps(hdc, LOGPIXELSX)
-                ' Every GetDC must be paired with ReleaseDC, or the device context leaks.
-                ReleaseDC(hwnd, hdc)
+                Try
+                    Dim hdc As IntPtr
+                    Dim hwnd As IntPtr = Process.GetCurrentProcess().MainWindowHandle
+                    hdc = GetDC(hwnd)
+                    _CurrentDPI = GetDeviceCaps(hdc, LOGPIXELSX)
+                    ' Every GetDC must be paired with ReleaseDC, or the device context leaks.
+                    ReleaseDC(hwnd, hdc)
+                Catch ex As Exception
+                    ' Where user32/gdi32 are missing, the form's own Graphics gives the DPI.
+                    Using g As Graphics = Me.CreateGraphics()
+                        _CurrentDPI = g.DpiX
+                    End Using
+                End Try
             End If
             Return _CurrentDPI
         End Get

@@ -24,6 +24,15 @@ Public NotInheritable Class SplashScreen
 
     End Sub
 
+    ''' <summary>
+    ''' Shows the splash without waiting for it to close; pending window messages are handled so
+    ''' that it is drawn at once.
+    ''' </summary>
+    Public Sub ShowSplash()
+        Me.Show()
+        Application.DoEvents()
+    End Sub
+
     Private Sub ApplicationTitle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplicationTitle.Click
         Me.Close()
     End Sub

@@ -82,7 +82,7 @@ Friend Class StockCutter
             TempCuttingSolution.CalcFitness()
         Next
         Population.Sort()
-        WorstCurrent = Population.Item(1).Fitness()
+        WorstCurrent = Population.Item(1).Fitness
         ' This adds Count/2 + 1 fresh random solutions. For example, 10 members gives indexes 0 To
         ' 5, which is 6 new solutions.
         For i = 0 To CType(Population.Count / 2, Short)
@@ -115,7 +115,7 @@ Friend Class StockCutter
             Population.Add(NewPop.Item(i))
         Next
         Population.Sort()
-        If (WorstCurrent < Population.Item(0).Fitness()) Then Beep()
+        If (WorstCurrent < Population.Item(0).Fitness) Then Beep()
         i = 0
         For Each TempCuttingSolution In Population
             i = i + 1

@@ -1,0 +1,107 @@
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Drives the program's forms from tests: dialogs are answered by a timer on the UI thread, so no
+''' test waits on a modal window.
+''' </summary>
+Friend Module UiHelpers
+
+    Function StartMainForm() As MainForm
+        Dim Form As New MainForm
+        Form.Show()
+        Application.DoEvents()
+        Return Form
+    End Function
+
+    Function ProjectOf(ByVal Form As MainForm) As LengthWiseProject
+        Return CType(GetType(MainForm).GetProperty("MyProject", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Form), LengthWiseProject)
+    End Function
+
+    ''' <summary>
+    ''' Calls a protected On... method of a control, as a user's action would.
+    ''' </summary>
+    Sub Raise(ByVal Target As Object, ByVal MethodName As String, ByVal Args As EventArgs)
+        Target.GetType().GetMethod(MethodName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, New Object() {Args})
+    End Sub
+
+    ''' <summary>
+    ''' Runs Action; each modal dialog that it opens is handed to Answer, which must close it.
+    ''' Returns the captions of the dialogs in the order they opened.
+    ''' </summary>
+    Function WithDialogs(ByVal Action As Action, ByVal Answer As Action(Of Form)) As List(Of String)
+        Dim Captions As New List(Of String)
+        Dim Answered As New HashSet(Of Form)
+        Dim Poll As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler Poll.Tick, Sub()
+                                  For Each Dialog As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                      If Dialog.Modal AndAlso Dialog.Visible AndAlso Answered.Add(Dialog) Then
+                                          Captions.Add(Dialog.Text)
+                                          Answer(Dialog)
+                                      End If
+                                  Next
+                              End Sub
+        Poll.Start()
+        Try
+            Action()
+        Finally
+            Poll.Stop()
+        End Try
+        Return Captions
+    End Function
+
+    Function Reply(ByVal Result As DialogResult) As Action(Of Form)
+        Return Sub(Dialog) Dialog.DialogResult = Result
+    End Function
+
+    Sub PumpUntil(ByVal Condition As Func(Of Boolean), Optional ByVal Seconds As Integer = 120)
+        Dim Deadline As Date = Now.AddSeconds(Seconds)
+        Do Until Condition()
+            If Now > Deadline Then Throw New TimeoutException()
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' Quick optimization, the given stock (length, quantity, part number) and parts (length,
+    ''' quantity, group, ID).
+    ''' </summary>
+    Sub FillProject(ByVal Project As LengthWiseProject, ByVal Stock As Object(,), ByVal Parts As Object(,))
+        Project.OptimizationLevel = Project.OptimizationItems()(0)
+        For I As Integer = 0 To Stock.GetUpperBound(0)
+            Project.Stock.Add(New StockListItem With {.Length = Stock(I, 0), .Quantity = Stock(I, 1), .PartNumber = Stock(I, 2)})
+        Next
+        For I As Integer = 0 To Parts.GetUpperBound(0)
+            Project.Lengths.Add(New PartListItem With {.Length = Parts(I, 0), .Quantity = Parts(I, 1), .Group = Parts(I, 2), .PartNumber = Parts(I, 3)})
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Saves a project filled as FillProject does (units in inches) and opens it on the form, as
+    ''' File > Open does.
+    ''' </summary>
+    Function OpenProject(ByVal Form As MainForm, ByVal Stock As Object(,), ByVal Parts As Object(,), Optional ByVal Solve As Boolean = False) As LengthWiseProject
+        Dim Project As New LengthWiseProject
+        Project.LengthUnits = "in"
+        FillProject(Project, Stock, Parts)
+        If Solve Then Calculated(Project)
+        Dim FileName As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".lwp")
+        Project.Save(FileName)
+        Form.LoadFile(FileName)
+        Return ProjectOf(Form)
+    End Function
+
+    ''' <summary>
+    ''' Runs the project's calculation and waits for its Done event.
+    ''' </summary>
+    Function Calculated(ByVal Project As LengthWiseProject) As Result
+        Dim Finished As Boolean
+        AddHandler Project.Done, Sub(s, e) Finished = True
+        Project.Calculate()
+        PumpUntil(Function() Finished)
+        Return Project.Solution
+    End Function
+End Module
