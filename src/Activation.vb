@@ -39,6 +39,10 @@ Public Class Activation
 
     Private Sub Activation_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.TextBox1.Text = MainForm.GetActivationCode
+        ' Mono leaves the link under Label3, which overlaps it, until its place in the stacking
+        ' order changes; moving it down and up again keeps it on top and clickable.
+        WebLink.SendToBack()
+        WebLink.BringToFront()
         ActivationCodeTextBox.Text = My.Settings.ActivationID
         If MainForm.IsActivated Then
             Label6.Text = "Activated"
@@ -71,7 +75,7 @@ Public Class Activation
     Private Sub WebLink_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles WebLink.LinkClicked
         Try
             ' Any failure to start the browser is ignored, and the dialog stays open.
-            System.Diagnostics.Process.Start("http://" & My.Resources.Website)
+            MainForm.OpenWebsite()
         Catch ex As Exception
         End Try
     End Sub

@@ -230,7 +230,7 @@ StrAtNow.Substring(5, 4) & "-" & StrAtNow.Substring(9, 3)
         AboutScreen.ShowDialog()
     End Sub
 
-    Private Sub Calculate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Calculate.Click
+    Private Sub Calculate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Calculate.Click, CalculateButton.Click
         CalculateResults()
     End Sub
 
@@ -517,7 +517,7 @@ StrAtNow.Substring(5, 4) & "-" & StrAtNow.Substring(9, 3)
         End Try
     End Sub
 
-    Private Sub SaveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripMenuItem.Click
+    Private Sub SaveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripMenuItem.Click, SaveToolStripButton.Click
         If MyProject.myFileName <> String.Empty Then
             MyProject.Save(MyProject.myFileName)
         Else
@@ -556,7 +556,7 @@ StrAtNow.Substring(5, 4) & "-" & StrAtNow.Substring(9, 3)
     End Function
 
 
-    Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
+    Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click, OpenToolStripButton.Click
         OpenFile()
     End Sub
 
@@ -575,6 +575,76 @@ StrAtNow.Substring(5, 4) & "-" & StrAtNow.Substring(9, 3)
 
     End Sub
 
+    Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
+        SaveAs()
+    End Sub
+
+    Private Sub DeleteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteToolStripMenuItem.Click
+        Try
+            ' Delete the selected rows of the active grid
+            If Me.ActiveControl Is StockGridView Then
+                DeleteGridSelectedRows(StockGridView)
+            ElseIf Me.ActiveControl Is PartsGridView Then
+                DeleteGridSelectedRows(PartsGridView)
+            End If
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub DeleteGridSelectedRows(ByVal Grid As DataGridView)
+        ' The rows' items are removed from the project list the grid is bound to.
+        Dim BoundList As IList = CType(Grid.DataSource, IList)
+        For Each Row As DataGridViewRow In Grid.SelectedRows.Cast(Of DataGridViewRow).ToList()
+            If Not Row.IsNewRow Then BoundList.Remove(Row.DataBoundItem)
+        Next
+    End Sub
+
+    Private Sub SelectAllToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectAllToolStripMenuItem.Click
+        ' Select all cells of the active grid
+        If Me.ActiveControl Is StockGridView Then
+            StockGridView.SelectAll()
+        ElseIf Me.ActiveControl Is PartsGridView Then
+            PartsGridView.SelectAll()
+        End If
+    End Sub
+
+    Private Sub ActivateToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ActivateToolStripMenuItem.Click
+        Dim ActivationDialog As New Activation
+        ActivationDialog.ShowDialog()
+    End Sub
+
+    Private Sub CheckForUpdatesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckForUpdatesToolStripMenuItem.Click
+        OpenWebsite()
+    End Sub
+
+    ''' <summary>
+    ''' Opens the product website in the browser. Mono cannot start an address by itself, so where
+    ''' that fails the desktop's xdg-open is asked to; a failure of both is ignored.
+    ''' </summary>
+    Friend Shared Sub OpenWebsite()
+        Dim Address As String = "http://" & My.Resources.Website
+        Try
+            System.Diagnostics.Process.Start(Address)
+        Catch ex As Exception
+            Try
+                System.Diagnostics.Process.Start("xdg-open", Address)
+            Catch
+            End Try
+        End Try
+    End Sub
+
+    Private Sub SendDiagnosticsReportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SendDiagnosticsReportToolStripMenuItem.Click
+        Dim Report As New ErrorDialog
+        Report.ShowDialog()
+    End Sub
+
+    Private Sub ShowAllSolutionsLink_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles ShowAllSolutionsLink.LinkClicked
+        Dim AllResults As New ShowAllResultsForm
+        AllResults.Results = MyProject.AllSolutions
+        AllResults.Show()
+    End Sub
+
     Private Sub CopyGridSelectedCells(ByVal Grid As DataGridView)
         Try
             If Grid.GetCellCount(DataGridViewElementStates.Selected) > 0 Then
@@ -588,7 +658,7 @@ StrAtNow.Substring(5, 4) & "-" & StrAtNow.Substring(9, 3)
 #End Region
 
 
-    Private Sub ShowOptionsDialog()
+    Private Sub ShowOptionsDialog() Handles OptionsButton.Click, OptionsToolStripMenuItem.Click
         Dim cd As New CutSettingsDialog
         If cd.ShowDialog(MyProject.Settings) = Windows.Forms.DialogResult.OK Then
 
@@ -637,7 +707,7 @@ StrAtNow.Substring(5, 4) & "-" & StrAtNow.Substring(9, 3)
 
     End Sub
 
-    Private Sub NewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewToolStripMenuItem.Click
+    Private Sub NewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewToolStripMenuItem.Click, NewToolStripButton.Click
         If CheckProjectSaved() Then
             NewProject()
 

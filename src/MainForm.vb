@@ -132,7 +132,7 @@ Partial Friend Class MainForm
         End Try
     End Function
 
-    Private Sub ShowHelp()
+    Private Sub ShowHelp() Handles HelpToolStripButton.Click, ContentsToolStripMenuItem.Click, IndexToolStripMenuItem.Click
         Try
             Help.ShowHelp(Me, "LengthWise.chm")
         Catch ex As Exception

@@ -9,6 +9,40 @@ Imports System.Threading
 ''' </summary>
 Friend Module UiHelpers
 
+    Private ReadOnly UiWork As New System.Collections.Concurrent.BlockingCollection(Of Action)
+    Private UiThread As Thread
+
+    ''' <summary>
+    ''' Runs a test's body on the one thread that all forms of the test run use, as the program
+    ''' runs on one UI thread, and passes on its failure.
+    ''' </summary>
+    Sub OnUiThread(ByVal Body As Action)
+        SyncLock UiWork
+            If UiThread Is Nothing Then
+                UiThread = New Thread(Sub()
+                                          For Each Work As Action In UiWork.GetConsumingEnumerable()
+                                              Work()
+                                          Next
+                                      End Sub)
+                UiThread.IsBackground = True
+                UiThread.SetApartmentState(ApartmentState.STA)
+                UiThread.Start()
+            End If
+        End SyncLock
+        Dim Failure As Exception = Nothing
+        Dim Finished As New ManualResetEventSlim()
+        UiWork.Add(Sub()
+                       Try
+                           Body()
+                       Catch ex As Exception
+                           Failure = ex
+                       End Try
+                       Finished.Set()
+                   End Sub)
+        Finished.Wait()
+        If Failure IsNot Nothing Then System.Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(Failure).Throw()
+    End Sub
+
     Function StartMainForm() As MainForm
         Dim Form As New MainForm
         Form.Show()
@@ -39,7 +73,8 @@ Friend Module UiHelpers
                                   For Each Dialog As Form In Application.OpenForms.Cast(Of Form).ToList()
                                       If Dialog.Modal AndAlso Dialog.Visible AndAlso Answered.Add(Dialog) Then
                                           Captions.Add(Dialog.Text)
-                                          Answer(Dialog)
+                                          ' Answered from the dialog's own message loop, so an answer may open and answer further dialogs.
+                                          Dialog.BeginInvoke(Sub() Answer(Dialog))
                                       End If
                                   Next
                               End Sub
