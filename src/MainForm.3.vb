@@ -575,6 +575,20 @@ StrAtNow.Substring(5, 4) & "-" & StrAtNow.Substring(9, 3)
 
     End Sub
 
+    Private Sub PrintPreviewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintPreviewToolStripMenuItem.Click
+        Dim Preview As New ReportPreview
+        Preview.ShowReport(New CutListReport(MyProject))
+    End Sub
+
+    Private Sub PrintToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintToolStripMenuItem.Click, PrintToolStripButton.Click
+        Try
+            Dim Report As New CutListReport(MyProject)
+            Report.Document.Print()
+        Catch ex As Exception
+            MsgBox("An error has occured while printing, please make sure a printer is installed and available", MsgBoxStyle.Exclamation, "Print Error")
+        End Try
+    End Sub
+
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
         SaveAs()
     End Sub

@@ -68,13 +68,21 @@ Friend Module UiHelpers
     Function WithDialogs(ByVal Action As Action, ByVal Answer As Action(Of Form)) As List(Of String)
         Dim Captions As New List(Of String)
         Dim Answered As New HashSet(Of Form)
+        Dim Failure As Exception = Nothing
         Dim Poll As New System.Windows.Forms.Timer With {.Interval = 50}
         AddHandler Poll.Tick, Sub()
                                   For Each Dialog As Form In Application.OpenForms.Cast(Of Form).ToList()
                                       If Dialog.Modal AndAlso Dialog.Visible AndAlso Answered.Add(Dialog) Then
                                           Captions.Add(Dialog.Text)
                                           ' Answered from the dialog's own message loop, so an answer may open and answer further dialogs.
-                                          Dialog.BeginInvoke(Sub() Answer(Dialog))
+                                          Dialog.BeginInvoke(Sub()
+                                                                 Try
+                                                                     Answer(Dialog)
+                                                                 Catch ex As Exception
+                                                                     Failure = If(Failure, ex)
+                                                                     Dialog.DialogResult = DialogResult.Cancel
+                                                                 End Try
+                                                             End Sub)
                                       End If
                                   Next
                               End Sub
@@ -84,6 +92,7 @@ Friend Module UiHelpers
         Finally
             Poll.Stop()
         End Try
+        If Failure IsNot Nothing Then System.Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(Failure).Throw()
         Return Captions
     End Function
 
