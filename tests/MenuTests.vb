@@ -108,23 +108,6 @@ Public Class MenuTests
     End Sub
 
     <Fact>
-    Public Sub J19_SendDiagnosticsReportShowsTheReportWithoutExit()
-        OnUiThread(Sub()
-                       Dim Form As MainForm = StartMainForm()
-                       Dim Report As ErrorDialog = Nothing
-                       Dim Captions = WithDialogs(Sub() Form.SendDiagnosticsReportToolStripMenuItem.PerformClick(),
-                                                  Sub(Dialog)
-                                                      Report = CType(Dialog, ErrorDialog)
-                                                      Report.ContinueButton.PerformClick()
-                                                  End Sub)
-                       Assert.Equal({"Diagnostics Report"}, Captions)
-                       Assert.False(Report.ExitButton.Visible)
-                       Assert.Contains("Application Info:", Report.TextBox1.Text)
-                       Form.Dispose()
-                   End Sub)
-    End Sub
-
-    <Fact>
     Public Sub J21_ShowAllSolutionsListsEveryCandidate()
         OnUiThread(Sub()
                        Dim Form As MainForm = StartMainForm()

@@ -16,7 +16,23 @@ Friend Module UiHelpers
     ''' Runs a test's body on the one thread that all forms of the test run use, as the program
     ''' runs on one UI thread, and passes on its failure.
     ''' </summary>
-    Sub OnUiThread(ByVal Body As Action)
+    Sub OnUiThread(ByVal Body As Action, Optional ByVal OwnThread As Boolean = False)
+        If OwnThread Then
+            ' For a body that ends its thread's message loop for good, as the program's exit does.
+            Dim WorkerFailure As Exception = Nothing
+            Dim Worker As New Thread(Sub()
+                                         Try
+                                             Body()
+                                         Catch ex As Exception
+                                             WorkerFailure = ex
+                                         End Try
+                                     End Sub)
+            Worker.SetApartmentState(ApartmentState.STA)
+            Worker.Start()
+            Worker.Join()
+            If WorkerFailure IsNot Nothing Then System.Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(WorkerFailure).Throw()
+            Return
+        End If
         SyncLock UiWork
             If UiThread Is Nothing Then
                 UiThread = New Thread(Sub()
