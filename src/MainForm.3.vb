@@ -97,6 +97,9 @@ Partial Friend Class MainForm
             MsgBox("Your trial has expired. See the help topic on Activation for information about how to purchase an activation code.")
         End If
 
+        ' Mono raises Activated only under a window manager, so the trial state is shown here too.
+        MainForm_Activated(Me, EventArgs.Empty)
+
     End Sub
 
 
@@ -626,6 +629,7 @@ StrAtNow.Substring(5, 4) & "-" & StrAtNow.Substring(9, 3)
     Private Sub ActivateToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ActivateToolStripMenuItem.Click
         Dim ActivationDialog As New Activation
         ActivationDialog.ShowDialog()
+        MainForm_Activated(Me, EventArgs.Empty)
     End Sub
 
     Private Sub CheckForUpdatesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckForUpdatesToolStripMenuItem.Click

@@ -272,7 +272,6 @@ Public Class MainFormTests
                            Dim Form As MainForm = Nothing
                            Dim Captions = WithDialogs(Sub() Form = StartMainForm(), Reply(DialogResult.OK))
                            Assert.Single(Captions)
-                           Raise(Form, "OnActivated", EventArgs.Empty)
                            Assert.Equal("Trial Expired", Form.ToolStripStatusLabel1.Text)
                            OpenProject(Form, {{100, -1, "Board"}}, {{50, 2, "", "L"}})
                            CalculateOnForm(Form)
