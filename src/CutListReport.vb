@@ -7,10 +7,13 @@ Public Class CutListReport
     Inherits DataDynamics.ActiveReports.ActiveReport
 
     Private Const LinesPerPage As Integer = 60
+    Private Const PartLineFormat As String = "    {0,-16}{1,-20}{2}"
     Private m_Units As String
+    Private m_ShowParts As Boolean
 
     Public Sub New(ByVal Project As LengthWiseProject)
         m_Units = Project.LengthUnits
+        m_ShowParts = MainForm.IsTraial()
         Document.Name = If(Project.ProjectName, String.Empty)
 
         AddLine("Cut List: " & Project.ProjectName)
@@ -45,10 +48,10 @@ Public Class CutListReport
     End Sub
 
     Private Sub AddPartLines(ByVal Parts As List(Of PartLength))
-        AddLine(String.Format("    {0,-16}{1,-20}{2}", "Length", "ID", "Group"))
+        AddLine(String.Format(PartLineFormat, "Length", "ID", "Group"))
         For Each Part As PartLength In Parts
-            If MainForm.IsTraial() Then
-                AddLine(String.Format("    {0,-16}{1,-20}{2}", Part.Length & " " & m_Units, Part.PartNumber, Part.Group))
+            If m_ShowParts Then
+                AddLine(String.Format(PartLineFormat, Part.Length & " " & m_Units, Part.PartNumber, Part.Group))
             Else
                 AddLine("    Trial Expired")
             End If

@@ -6,13 +6,6 @@ Imports System.Runtime.Serialization.Formatters.Binary
 ''' </summary>
 Public Class MainFormTests
 
-    Private Shared Function CalculateOnForm(ByVal Form As MainForm) As List(Of String)
-        Return WithDialogs(Sub()
-                               Form.Calculate.PerformClick()
-                               PumpUntil(Function() Form.CalculateButton.Visible)
-                           End Sub, Reply(DialogResult.OK))
-    End Function
-
     Private Shared Function OpenBookcase(ByVal Form As MainForm) As LengthWiseProject
         Dim Project As LengthWiseProject = OpenProject(Form, {{96, -1, "Board"}}, {{30, 4, "Shelf", "S1"}, {200, 1, "", "Top"}}, True)
         Form.ProjectNameTextBox.Text = "Bookcase"

@@ -155,6 +155,17 @@ Friend Module UiHelpers
     End Function
 
     ''' <summary>
+    ''' Clicks the toolbar's Calculate and waits until the results are shown, answering the
+    ''' messages on the way; returns their captions.
+    ''' </summary>
+    Function CalculateOnForm(ByVal Form As MainForm) As List(Of String)
+        Return WithDialogs(Sub()
+                               Form.Calculate.PerformClick()
+                               PumpUntil(Function() Form.CalculateButton.Visible)
+                           End Sub, Reply(DialogResult.OK))
+    End Function
+
+    ''' <summary>
     ''' Runs the project's calculation and waits for its Done event.
     ''' </summary>
     Function Calculated(ByVal Project As LengthWiseProject) As Result
