@@ -34,9 +34,9 @@ Public Class ReportPreview
             Case 1000
                 ExportToPdf()
             Case 1001
-                ' Hiding rather than closing keeps the form and its toolbar for the next
-                ' ShowReport call.
-                Me.Hide()
+                ' Setting DialogResult ends ShowDialog and hides the form rather than closing it, so
+                ' the form and its toolbar stay for the next ShowReport call.
+                Me.DialogResult = Windows.Forms.DialogResult.Cancel
         End Select
     End Sub
 

@@ -36,7 +36,11 @@ Public Class ReportTests
                                                       End If
                                                   End Sub)
                        Assert.Equal({"ReportPreview", "Export to PDF"}, Captions)
-                       Assert.False(Preview.Visible)
+                       Assert.False(Preview.Visible Or Preview.IsDisposed)
+                       ' The Close tool ends the dialog: the main form is enabled and takes a menu command again.
+                       Assert.True(Form.Enabled)
+                       Assert.Equal({"ReportPreview"}, WithDialogs(Sub() Form.PrintPreviewToolStripMenuItem.PerformClick(),
+                                                                   Sub(Dialog) Tool(CType(Dialog, ReportPreview), "Close").PerformClick()))
                        Assert.Contains("Cut List: Table", PageText)
                        Assert.Contains("#1 Board - 100 in    Quantity: 1    Waste: 20 in", PageText)
                        Assert.Contains("    40 in           L1                  Legs", PageText)
