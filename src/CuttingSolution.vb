@@ -115,7 +115,7 @@ Public Class CuttingSolution
             b = True
             For Each g In Groups
                 ' Groups are tried in list order, so earlier groups fill first.
-                If g.FreeLength - m_Settings.MinOffCutLength - (g.Lengths.Count - 1) * m_Settings.CutWidth >= l.Length Then
+                If g.FreeLength - m_Settings.MinOffCutLength - g.Lengths.Count * m_Settings.CutWidth >= l.Length Then
                     g.Lengths.Add(l)
                     'this length has been assigned so remove if from the list
                     b = False

@@ -39,6 +39,13 @@ Public Class CuttingRulesTests
                        Assert.Single(Solution.CutPatterns)
                        Assert.Equal(100 - 90 - 2 * 2, Solution.CutPatterns(0).WasteLength)
                        Assert.Equal(6, Solution.WasteLength)
+
+                       ' A part added to a stock already in use needs its own cut too.
+                       Project = New LengthWiseProject
+                       Project.Settings.MinOffCutLength = 20
+                       Project.Settings.CutWidth = 5
+                       FillProject(Project, {{100, -1, "S"}}, {{40, 2, "", ""}})
+                       Assert.All(Calculated(Project).CutPatterns, Sub(cp) Assert.InRange(cp.WasteLength, 20, 100))
                    End Sub)
     End Sub
 
