@@ -748,7 +748,18 @@ StrAtNow.Substring(5, 4) & "-" & StrAtNow.Substring(9, 3)
         End Try
         MyProject.LengthUnits = My.Settings.LengthUnits
         BindControlsToProject()
+        SetupGridColumns()
 
+        ' This is done last, after the setup above, so a new project starts without unsaved
+        ' changes.
+        MyProject.ClearDirtyFlag()
+
+    End Sub
+
+    ''' <summary>
+    ''' The column setup that must follow each binding of the grids, for a new project and an opened one.
+    ''' </summary>
+    Private Sub SetupGridColumns()
         ' Columns are looked up by name, so the grids must already have the Length, Quantity,
         ' Group, PartNumber and Preferred columns at this point.
         PartsGridView.Columns("Length").DisplayIndex = 0
@@ -769,11 +780,6 @@ StrAtNow.Substring(5, 4) & "-" & StrAtNow.Substring(9, 3)
 
         PartsGridView.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
         StockGridView.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
-
-        ' This is done last, after the setup above, so a new project starts without unsaved
-        ' changes.
-        MyProject.ClearDirtyFlag()
-
     End Sub
 
 End Class

@@ -113,6 +113,7 @@ Partial Friend Class MainForm
         MyProject = Project
         MyProject.myFileName = FileName
         BindControlsToProject()
+        SetupGridColumns()
         ShowResults()
         MyProject.ClearDirtyFlag()
     End Sub

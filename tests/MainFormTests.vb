@@ -197,7 +197,10 @@ Public Class MainFormTests
                        Dim FileName As String = OpenBookcase(Source).myFileName
                        Source.Dispose()
                        Dim Form As MainForm = StartMainForm()
+                       Dim Headers = Function() String.Join("|", {Form.StockGridView, Form.PartsGridView}.SelectMany(Function(g) g.Columns.Cast(Of DataGridViewColumn)).Select(Function(c) c.HeaderText).OrderBy(Function(h) h))
+                       Dim NewProjectHeaders As String = Headers()
                        Form.LoadFile(FileName)
+                       Assert.Equal(NewProjectHeaders, Headers())
                        Assert.Equal("Bookcase", Form.ProjectNameTextBox.Text)
                        Assert.Equal("Quick", Form.OptimizationCombo.Text)
                        Assert.Equal(96.0, Form.StockGridView.Rows(0).Cells("Length").Value)
