@@ -148,9 +148,9 @@ Public Class CutGroup
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function CompareTo(ByVal other As CutGroup) As Integer Implements System.IComparable(Of CutGroup).CompareTo
-        ' Orders groups by stock length, shortest first. 6000 against 4000 gives 2000, so this
-        ' group sorts after the other. The Double difference is converted to Integer.
-        Return StockLength.Length - other.StockLength.Length
+        ' Orders groups by stock length, shortest first. 6000 against 4000 gives 1, so this
+        ' group sorts after the other.
+        Return StockLength.Length.CompareTo(other.StockLength.Length)
     End Function
 
 End Class

@@ -86,6 +86,8 @@ Public Class CutSettings
             .GroupingFactor = Me.m_groupingFactor
             .PreferredFactor = Me.m_preferredFactor
             .WasteFactor = Me.m_wasteFactor
+            .CutWidth = Me.m_CutWidth
+            .MinOffCutLength = Me.m_MinOffCut
         End With
     End Sub
 

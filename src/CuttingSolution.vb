@@ -218,7 +218,7 @@ ErrH:
         For Each stk As StockLength In m_stock
             If stk.Length - m_Settings.MinOffCutLength > longestlen.Length Then
                 If StockUsage.ContainsKey(stk.PartNumber) = False Then
-                    Return True
+                    If stk.Quantity <> 0 Then Return True
                 Else
                     If StockUsage.Item(stk.PartNumber) < stk.Quantity Or stk.Quantity = -1 Then
                         Return True
@@ -249,9 +249,9 @@ ErrH:
             i = 0
             For Each g In Groups
                 If g.StockLength Is stk Then i += 1
-                ' Only quantities above zero are enforced here. Groups past the allowed count are
-                ' emptied in place, and then the empty ones are dropped from the list.
-                If i > stk.Quantity And stk.Quantity > 0 Then
+                ' Only quantities above zero are enforced here. This stock's groups past the allowed
+                ' count are emptied in place, and then the empty ones are dropped from the list.
+                If g.StockLength Is stk And i > stk.Quantity And stk.Quantity > 0 Then
                     For Each l In g.Lengths
                         UnusedLengths.Add(l)
                     Next

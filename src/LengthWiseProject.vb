@@ -155,10 +155,10 @@ Imports System.Collections.ObjectModel
     ''' <param name="Filename"></param>
     ''' <remarks></remarks>
     Public Sub Save(ByVal Filename As String)
-        Dim stream As New FileStream(Filename, FileMode.Create, FileAccess.Write)
-        Dim Formatter As New BinaryFormatter
-        Formatter.Serialize(stream, Me)
-        stream.Close()
+        Using stream As New FileStream(Filename, FileMode.Create, FileAccess.Write)
+            Dim Formatter As New BinaryFormatter
+            Formatter.Serialize(stream, Me)
+        End Using
         myFileName = Filename
         m_IsDirty = False
     End Sub
@@ -283,6 +283,7 @@ Imports System.Collections.ObjectModel
             If m_Cutter.Lengths.Count > 0 Then
                 For I As Integer = 1 To OptimizationLevel.Iterations
                     If Not W.CancellationPending Then
+                        Args = New LengthWiseProgressEventArgs
                         m_Cutter.DoSingleIteration()
                         Args.ProgressPercent = (I / OptimizationLevel.Iterations) * 100
                         Args.WastePercent = m_Cutter.Solution.Waste * 100
@@ -331,7 +332,7 @@ Imports System.Collections.ObjectModel
 
     Private Sub BW_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BW.ProgressChanged
         Dim Args As LengthWiseProgressEventArgs = CType(e.UserState, LengthWiseProgressEventArgs)
-        RaiseEvent Progress(e.ProgressPercentage, Args)
+        RaiseEvent Progress(Me, Args)
     End Sub
 
     Private Sub BW_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BW.RunWorkerCompleted

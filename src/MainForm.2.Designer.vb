@@ -140,7 +140,7 @@ Partial Class MainForm
         Me.StockGridView.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.StockGridView.Location = New System.Drawing.Point(3, 3)
         Me.StockGridView.Name = "StockGridView"
-        Me.StockGridView.ScrollBars = System.Windows.Forms.ScrollBars.Horizontal
+        Me.StockGridView.ScrollBars = System.Windows.Forms.ScrollBars.Both
         Me.StockGridView.Size = New System.Drawing.Size(722, 419)
         Me.StockGridView.TabIndex = 7
         '

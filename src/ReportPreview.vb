@@ -75,9 +75,7 @@ Public Class ReportPreview
                 End With
                 Try
                     e.Export(m_Report.Document, strFileName)
-
-                    e.Dispose()
-                Catch ex As System.AccessViolationException
+                Catch ex As System.UnauthorizedAccessException
                     MsgBox("Unable to write the pdf file, make sure you have write access to the location you selected")
                 Catch ex As Exception
                     MsgBox("Could not write the PDF fle")
@@ -85,6 +83,8 @@ Public Class ReportPreview
             End If
         Catch ex As Exception
             MsgBox("Unable to export the pdf document. Please make sure that the PDF export component of Active Reports is installed.")
+        Finally
+            e.Dispose()
         End Try
 
 

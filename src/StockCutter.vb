@@ -17,11 +17,11 @@ Friend Class StockCutter
         CandidateInPopulation = Nothing
         m_PopulationSize = popSize
         Population.Clear()
+        UnassignedLengths = New PartLengthCollection
 
-        ' With no stock, UnassignedLengths refers to the Lengths collection itself and does not
-        ' copy it.
+        ' With no stock, every part is unassigned; UnassignedLengths holds them apart from Lengths.
         If Stock.Count = 0 Then
-            UnassignedLengths = Lengths
+            UnassignedLengths.AddRange(Lengths)
             Exit Sub
         End If
         Stock.Sort()

@@ -26,6 +26,13 @@ Public Class CuttingRulesTests
                        Assert.InRange(ShortUsed, 0, 2)
                        Assert.Empty(Solution.UnAssignedParts)
                        Assert.Equal(10, Solution.TotalPartCount)
+
+                       ' Stock of quantity 0 is none: a part that only it could take is unassigned, and the calculation ends.
+                       Project = New LengthWiseProject
+                       FillProject(Project, {{100, 0, "None"}, {50, -1, "Short"}}, {{90, 1, "", "long"}, {40, 2, "", ""}})
+                       Solution = Calculated(Project)
+                       Assert.Equal({"long"}, Solution.UnAssignedParts.Select(Function(p) p.PartNumber))
+                       Assert.Equal({"Short"}, Solution.CutPatterns.Select(Function(cp) cp.Stock.PartNumber).Distinct())
                    End Sub)
     End Sub
 
