@@ -275,7 +275,7 @@ Imports System.Collections.ObjectModel
     End Sub
 
     Private Sub BW_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BW.DoWork
-        Dim Args As New LengthWiseProgressEventArgs
+        Dim Args As LengthWiseProgressEventArgs
         Dim W As BackgroundWorker = CType(sender, BackgroundWorker)
 
         Try
