@@ -1,6 +1,6 @@
 Imports System.Runtime.Serialization.Formatters.Binary
 Imports System.Windows.Forms
-Imports ActiveReports.Document
+Imports DataDynamics.ActiveReports.Document
 Imports System.Drawing
 Imports System.Runtime.InteropServices
 
