@@ -54,7 +54,7 @@ Public Class CutSettingsDialog
             MsgBox("Unable to show the requested help topic.  Please make sure that the application help file in installed", MsgBoxStyle.OkOnly Or MsgBoxStyle.Critical, "Help Not Available")
         End Try
     End Sub
-    Private Sub HelpButton_Click(sender As System.Object, e As System.EventArgs) Handles MyHelpButton.Click
+    Private Sub MyHelpButton_Click(sender As System.Object, e As System.EventArgs) Handles MyHelpButton.Click
         ShowHelp()
     End Sub
 

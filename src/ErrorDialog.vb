@@ -36,7 +36,7 @@ Public Class ErrorDialog
 
     End Function
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReportButton.Click
+    Private Sub ReportButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReportButton.Click
 
         Dim WC As New WebClient
         Dim Parameters As New System.Collections.Specialized.NameValueCollection
@@ -48,9 +48,8 @@ Public Class ErrorDialog
 
             ' Posts the four fields form-encoded; any network or server failure lands in the catch
             ' below, and the dialog stays open.
-            Dim bytes As Byte() = WC.UploadValues("http://www.vendor.example/lengthwise/lengthwiseerrorreport.asp", Parameters)
+            WC.UploadValues("http://www.vendor.example/lengthwise/lengthwiseerrorreport.asp", Parameters)
 
-            Dim returns As String = System.Convert.ToBase64String(bytes)
             MsgBox("Thank you for submitting your report", , "Report Sent")
 
         Catch ex As Exception

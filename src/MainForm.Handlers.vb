@@ -5,7 +5,7 @@ Imports System.Text
 Partial Friend Class MainForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Try
             'If the user upgrades, setting are upgraded and the DoUpgrade setting will
