@@ -85,9 +85,8 @@ Public Class CuttingSolution
     'assign Lengths to CutGroup as needed
     Private Sub CreateGroups(ByRef NewLengths As PartLengthCollection)
         ' Lengths are placed in two passes: first-fit into the groups already present, then the
-        ' rest are shuffled and packed into new groups cut from randomly chosen stock. The local
-        ' UnasignedLengths (one s) is separate from the UnassignedLengths field.
-        Dim b As Boolean, CutLength As Double, grp As CutGroup, l As PartLength, g As CutGroup, UnasignedLengths As New PartLengthCollection
+        ' rest are shuffled and packed into new groups cut from randomly chosen stock.
+        Dim b As Boolean, CutLength As Double, grp As CutGroup, l As PartLength, g As CutGroup, PendingLengths As New PartLengthCollection
         Dim stock As StockLength, UnusedLengths As PartLengthCollection, freeLen As Double
         Dim StockUsage As New Dictionary(Of String, Integer)
 
@@ -125,14 +124,14 @@ Public Class CuttingSolution
 
             If b Then
                 'length has not been assigned 
-                UnasignedLengths.Add(l)
+                PendingLengths.Add(l)
             End If
         Next
 
-        UnasignedLengths.RandomizeCollection()
+        PendingLengths.RandomizeCollection()
 
         'loop until no more lengths to add
-        Do While UnasignedLengths.Count > 0
+        Do While PendingLengths.Count > 0
             'create new group
             grp = New CutGroup
             'choose random stock length
@@ -146,7 +145,7 @@ Public Class CuttingSolution
                 UnusedLengths = New PartLengthCollection
                 Dim lntmp As New PartLengthCollection
 
-                For Each l In UnasignedLengths
+                For Each l In PendingLengths
                     Dim w As Double
 
                     If freeLen = 0 Then
@@ -169,12 +168,12 @@ Public Class CuttingSolution
 
                 'remove lengths from list of those to be cut
                 For Each l In lntmp
-                    UnasignedLengths.Remove(l)
+                    PendingLengths.Remove(l)
                     grp.Lengths.Add(l)
                 Next
 
                 ' Parts that did not fit carry over in their shuffled order to the next new group.
-                UnasignedLengths = UnusedLengths
+                PendingLengths = UnusedLengths
 
                 If grp.Lengths.Count > 0 Then
                     Groups.Add(grp)
@@ -189,10 +188,10 @@ Public Class CuttingSolution
                 End If
             Else
                 'task cannot be completed
-                If Not IsStockAvailable(StockUsage, UnasignedLengths) Then
+                If Not IsStockAvailable(StockUsage, PendingLengths) Then
                     'record unassigned parts
                     UnassignedLengths = New PartLengthCollection
-                    For Each l In UnasignedLengths
+                    For Each l In PendingLengths
                         Me.UnassignedLengths.Add(l)
                     Next
                     Exit Sub
@@ -286,17 +285,15 @@ ErrH:
     End Function
 
     Public Overrides Function ToString() As String
-        Dim strText As String = "", Total As Double, grpTotal As Double, g As CutGroup, l As PartLength, b As String, stocklength As StockLength, TotalStock As Double
+        Dim strText As String = "", grpTotal As Double, g As CutGroup, l As PartLength, b As String, stocklength As StockLength
         For Each g In Groups
             grpTotal = 0
             b = ""
             For Each l In g.Lengths
                 grpTotal += l.Length
-                Total += l.Length
                 b &= l.Length & ", "
             Next
             stocklength = g.StockLength
-            TotalStock += stocklength.Length
             b = stocklength.Length & " -> " & b & " = " & grpTotal & vbCrLf
             strText &= b
         Next
@@ -305,12 +302,10 @@ ErrH:
     End Function
 
     Public Function Waste() As Double
-        Dim Total As Double, TotalStk As Double, g As CutGroup, l As PartLength, b As String, stocklength As StockLength, w As Double
+        Dim Total As Double, TotalStk As Double, g As CutGroup, l As PartLength, stocklength As StockLength, w As Double
         For Each g In Groups
-            b = ""
             For Each l In g.Lengths
                 Total += l.Length
-                b &= l.Length & ", "
             Next
             Total += (g.Lengths.Count - 1) * m_Settings.CutWidth
             stocklength = g.StockLength
@@ -501,7 +496,7 @@ ErrH:
     End Function
 
     Private Function GetFitness() As Double
-        Dim StockLen As Double, l As Double, v As Double, GroupThingValue As Double, CutLength As Double, s2 As String
+        Dim StockLen As Double, l As Double, v As Double, Score As Double, CutLength As Double, s2 As String
         'work out groups that have smallest waste
         For Each g As CutGroup In Groups
 
@@ -512,12 +507,12 @@ ErrH:
             If g.StockLength.Preferred Then
                 ' Example: a 6000 stock with PreferredFactor 5 lowers the score by 6000 * 5 / 50 =
                 ' 600.
-                GroupThingValue -= StockLen * m_Settings.PreferredFactor / 50
+                Score -= StockLen * m_Settings.PreferredFactor / 50
             End If
 
             v = StockLen - CutLength
             l += v ^ 2
-            GroupThingValue += v
+            Score += v
 
             'score for the number of different groups of parts used in a stock length
             Dim GroupCount As New Hashtable
@@ -535,23 +530,20 @@ ErrH:
             Next
 
             'waste is more significant than group
-            Dim ICountPow As Double
-
-            ICountPow = (GroupCount.Count * (m_Settings.GroupingFactor ^ 2))
-            GroupThingValue += ICountPow
+            Score += GroupCount.Count * (m_Settings.GroupingFactor ^ 2)
         Next
 
         'calculate fitness
-        If GroupThingValue <> 0 Then
-            GetFitness = GroupThingValue
+        If Score <> 0 Then
+            GetFitness = Score
 
-            If GroupThingValue > 0 Then
-                GetFitness -= Sqrt(l / GroupThingValue) * m_Settings.WasteFactor
+            If Score > 0 Then
+                GetFitness -= Sqrt(l / Score) * m_Settings.WasteFactor
             End If
         End If
 
         'pentaly for each unassigned
-        GetFitness = GetFitness + (UnassignedLengths.Count * 10000) + GroupThingValue
+        GetFitness = GetFitness + (UnassignedLengths.Count * 10000) + Score
 
         'apply value for length of unassigned parts
         Dim l2 As PartLength
