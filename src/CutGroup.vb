@@ -49,7 +49,7 @@ Public Class CutGroup
     ''' Private member to store the currently assigned stock length
     ''' </summary>
     ''' <remarks></remarks>
-    Private AssignedStockLength_m As StockLength
+    Private m_StockLength As StockLength
 
     ''' <summary>
     ''' StockLength assigned to this cut group
@@ -59,10 +59,10 @@ Public Class CutGroup
     ''' <remarks></remarks>
     Public Property StockLength() As StockLength
         Get
-            Return AssignedStockLength_m
+            Return m_StockLength
         End Get
         Set(ByVal value As StockLength)
-            AssignedStockLength_m = value
+            m_StockLength = value
         End Set
     End Property
 
@@ -101,13 +101,13 @@ Public Class CutGroup
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Overrides Function ToString() As String
-        Dim StringBuilder As String
-        StringBuilder = StockLength.Length & ":"
+        Dim Text As String
+        Text = StockLength.Length & ":"
         For Each item As PartLength In m_lengths
-            StringBuilder &= item.Length & ", "
+            Text &= item.Length & ", "
         Next
-        StringBuilder &= " : (" & FreeLength & ")"
-        Return StringBuilder
+        Text &= " : (" & FreeLength & ")"
+        Return Text
     End Function
 
     ''' <summary>

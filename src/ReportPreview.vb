@@ -45,7 +45,7 @@ Public Class ReportPreview
     ''' the outer one.
     ''' </summary>
     Private Sub ExportToPdf()
-        Dim e As DataDynamics.ActiveReports.Export.Pdf.PdfExport = New DataDynamics.ActiveReports.Export.Pdf.PdfExport()
+        Dim Exporter As New PdfExport()
         Dim filedlg As SaveFileDialog
 
         filedlg = New SaveFileDialog
@@ -68,13 +68,13 @@ Public Class ReportPreview
             filedlg.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
             If filedlg.ShowDialog() = DialogResult.OK Then
                 Dim strFileName As String = filedlg.FileName
-                With e.Options
+                With Exporter.Options
                     .Application = My.Application.Info.Title
                     .Subject = m_Report.Document.Name
                     .Title = m_Report.Document.Name
                 End With
                 Try
-                    e.Export(m_Report.Document, strFileName)
+                    Exporter.Export(m_Report.Document, strFileName)
                 Catch ex As System.UnauthorizedAccessException
                     MsgBox("Unable to write the pdf file, make sure you have write access to the location you selected")
                 Catch ex As Exception
@@ -84,7 +84,7 @@ Public Class ReportPreview
         Catch ex As Exception
             MsgBox("Unable to export the pdf document. Please make sure that the PDF export component of Active Reports is installed.")
         Finally
-            e.Dispose()
+            Exporter.Dispose()
         End Try
 
 

@@ -97,7 +97,7 @@
     ''' </summary>
     Public ReadOnly Property WastePercent() As Double
         Get
-            Return CType(WasteLength / StockLength * 100, Double)
+            Return WasteLength / StockLength * 100
         End Get
     End Property
     ''' <summary>
